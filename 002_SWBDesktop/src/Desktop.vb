@@ -267,6 +267,20 @@ Public Class Desktop
         End If
     End Sub
 
+    ''' <summary>
+    ''' Starts a drag of the borderless window. MouseMove adds the caption height back, so the
+    ''' point pressed on the toolbar stays under the pointer.
+    ''' </summary>
+    Private Sub ToolStrip_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+
+        If Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None Then
+            If e.Button = Windows.Forms.MouseButtons.Left Then
+                mouseOffset = New Point(-e.X, -e.Y - SystemInformation.CaptionHeight)
+                isMouseDown = True
+            End If
+        End If
+    End Sub
+
     Private Sub ToolStrip_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip.MouseUp
 
         If Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None Then
@@ -278,7 +292,7 @@ Public Class Desktop
 
     Private Sub Desktop_Load(ByVal Sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Stays hidden until location and size from the command line are applied. It is shown
-        ' again at the end of this method.
+        ' when this method returns; showing it here would raise Load again.
         Me.Visible = False
 
         AutoHide.Checked = False : AutoHide.Checked = True
@@ -383,7 +397,6 @@ Public Class Desktop
             newSize2.Width = Me.Size.Width
             newSize2.Height = Me.Size.Height - 25
             Me.Size = newSize2
-            Me.Visible = True
         End If
     End Sub
 
