@@ -3,6 +3,16 @@
 ''' handled per run.
 ''' </summary>
 Public Class Info
+    ''' <summary>
+    ''' Writes the list back to the item file, one item a line, as the commands below do.
+    ''' </summary>
+    Friend Sub SaveList()
+        Dim k As String = ""
+        For t As Integer = 0 To List.Items.Count - 1
+            k = k + List.Items(t) + Chr(13)
+        Next
+        IO.File.WriteAllText(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\Data\DeskItems.swrs", k)
+    End Sub
     Private Sub Info_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim UserName As String = My.User.CurrentPrincipal.Identity.Name
         Dim j, a As Integer

@@ -23,9 +23,9 @@ Public Class URLReq
     Private Sub URLReq_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MsgBox(Command())
 
-        ' The shown URL runs from character 8 to two characters before the "|"; with "|" at 20,
-        ' characters 8 to 18 are shown.
-        Label2.Text = Mid(Command(), 8, InStr(Command(), "|") - 9)
+        ' The shown URL runs from character 8, after "err 01 ", to the character before the "|";
+        ' with "|" at 20, characters 8 to 19 are shown.
+        Label2.Text = Mid(Command(), 8, InStr(Command(), "|") - 8)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -37,8 +37,8 @@ Public Class URLReq
                 Info.WebBrowser1.Url = Uri
 
                 Dim TNO As Integer = Val(Mid(Command(), InStr(Command(), "#") + 1))
-                Dim OName As String = TextBox1.Text & Mid(Command(), InStr(Command(), "|") + 1, InStr(Command(), "#") - 1)
-                Dim NName As String = TextBox1.Text & Mid(Command(), InStr(Command(), "|") + 1)
+                Dim OName As String = TextBox1.Text & Mid(Command(), InStr(Command(), "|"), InStr(Command(), "#") - 1)
+                Dim NName As String = TextBox1.Text & Mid(Command(), InStr(Command(), "|"))
                 ' The number after "#" is the list index to replace; Val stops at the first
                 ' non-digit.
                 Info.List.Items.RemoveAt(Val(Mid(Command(), InStr(Command(), "#") + 1)))
@@ -54,8 +54,8 @@ Public Class URLReq
                     Info.WebBrowser1.Url = Uri
 
                     Dim TNO As Integer = Val(Mid(Command(), InStr(Command(), "#") + 1))
-                    Dim OName As String = "http://" & TextBox1.Text & Mid(Command(), InStr(Command(), "|") + 1, InStr(Command(), "#") - 1)
-                    Dim NName As String = "http://" & TextBox1.Text & Mid(Command(), InStr(Command(), "|") + 1)
+                    Dim OName As String = "http://" & TextBox1.Text & Mid(Command(), InStr(Command(), "|"), InStr(Command(), "#") - 1)
+                    Dim NName As String = "http://" & TextBox1.Text & Mid(Command(), InStr(Command(), "|"))
                     Info.List.Items.RemoveAt(Val(Mid(Command(), InStr(Command(), "#") + 1)))
                     Info.List.Items.Add(OName)
 
@@ -72,6 +72,7 @@ Public Class URLReq
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
             Info.List.Items.RemoveAt(Val(Mid(Command(), InStr(Command(), "#") + 1)))
+            Info.SaveList()
             End
         Catch
             End
