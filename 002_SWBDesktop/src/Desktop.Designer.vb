@@ -96,7 +96,9 @@ Partial Class Desktop
         '
         'Borders
         '
+        Me.Borders.Checked = True
         Me.Borders.CheckOnClick = True
+        Me.Borders.CheckState = System.Windows.Forms.CheckState.Checked
         Me.Borders.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.Borders.Image = CType(resources.GetObject("Borders.Image"), System.Drawing.Image)
         Me.Borders.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -208,11 +210,13 @@ Partial Class Desktop
         Me.Controls.Add(Me.TopBar)
         Me.Controls.Add(Me.WebBrowser1)
         Me.Controls.Add(Me.ToolStrip)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.SizableToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "Desktop"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "SuperWarrior Browser"
         Me.ToolStrip.ResumeLayout(False)
         Me.ToolStrip.PerformLayout()

@@ -291,13 +291,19 @@ Public Class Desktop
     End Sub
 
     Private Sub Desktop_Load(ByVal Sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono raises Load again each time the window is recreated, as the Borders toggle does
+        ' when it changes ShowInTaskbar; the work below is done once.
+        Static Loaded As Boolean
+        If Loaded Then Exit Sub
+        Loaded = True
         ' Stays hidden until location and size from the command line are applied. It is shown
-        ' when this method returns; showing it here would raise Load again.
+        ' again at the end of this method.
         Me.Visible = False
 
         AutoHide.Checked = False : AutoHide.Checked = True
-        ' Going True then False runs Borders_CheckedChanged both ways. The offsets cancel, and the
-        ' window ends borderless and out of the taskbar.
+        ' Borders starts checked and the window borderless and out of the taskbar, so only the
+        ' change to False runs Borders_CheckedChanged, and the window is not recreated before it
+        ' is first shown. Its offset is replaced by the location read below.
         Borders.Checked = True : Borders.Checked = False
 
         If Command() = "" Or Command() = " " Then
@@ -397,6 +403,7 @@ Public Class Desktop
             newSize2.Width = Me.Size.Width
             newSize2.Height = Me.Size.Height - 25
             Me.Size = newSize2
+            Me.Visible = True
         End If
     End Sub
 
