@@ -61,6 +61,9 @@ Namespace Mono.WebKit
 
             Select Case CallMsg.MethodName
                 Case "Load"
+                    ' WebBrowser also calls Shutdown from its finalizer, which a proxy cannot answer
+                    ' while the process ends; its control is kept from being finalized.
+                    GC.SuppressFinalize(Control.FromHandle(CallMsg.Args(0)))
                     Result = True
                 Case "get_Navigation"
                     Result = GetTransparentProxy()
