@@ -32,7 +32,7 @@ Public Class Desktop
             Else
                 SaveData &= "n|"
             End If
-            If AutoRef.Enabled = False Then
+            If AutoRef.Checked = False Then
                 ' The pair "0" and "n" means auto refresh is off. Desktop_Load checks for exactly
                 ' this pair.
                 SaveData &= "0|"
