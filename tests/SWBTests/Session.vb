@@ -107,6 +107,10 @@ Public Class Session
     ''' </summary>
     Public Shared Sub ShowToolbar(ByVal Window As String)
         Dim Before As Rectangle = Geometry(Window)
+        If Windows("^ToolStrip$").Length > 0 Then
+            Xdo("mousemove " & Before.X + 300 & " " & Before.Y + 12)
+            Return
+        End If
         Dim Shown As New Rectangle(Before.X, Before.Y - 25, Before.Width, Before.Height + 25)
         For Try1 As Integer = 1 To 5
             Xdo("mousemove " & Before.X + 300 & " " & Before.Y + 40)
