@@ -14,6 +14,10 @@ Public Class Session
     Public Shared ReadOnly Bin As String = Path.GetDirectoryName(GetType(Session).Assembly.Location)
     Public ReadOnly Home As String = Path.Combine(Path.GetTempPath(), "swb-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Started As New List(Of Process)
+    ''' <summary>
+    ''' More environment variables for the programs that Start starts.
+    ''' </summary>
+    Public ReadOnly Variables As New Dictionary(Of String, String)
     Private ReadOnly Printed As New Text.StringBuilder
 
     ''' <summary>
@@ -30,11 +34,11 @@ Public Class Session
     End Sub
 
     ''' <summary>
-    ''' Starts a program of Folder (bin/ unless given) as a user does, with mono, in a process
-    ''' group of its own, so that the programs it starts in turn end with it.
+    ''' Starts a program of Folder (bin/ unless given) as a user does, with mono (a script with
+    ''' bash), in a process group of its own, so that the programs it starts in turn end with it.
     ''' </summary>
-    Public Function Start(ByVal Program As String, ByVal Arguments As String, Optional ByVal Folder As String = Nothing, Optional ByVal Proxy As String = Nothing) As Process
-        Dim Info As New ProcessStartInfo("setsid", "mono """ & Path.Combine(If(Folder, Bin), Program) & """ " & Arguments)
+    Public Function Start(ByVal Program As String, ByVal Arguments As String, Optional ByVal Folder As String = Nothing) As Process
+        Dim Info As New ProcessStartInfo("setsid", If(Program.EndsWith(".sh"), "bash ", "mono ") & """" & Path.Combine(If(Folder, Bin), Program) & """ " & Arguments)
         Info.UseShellExecute = False
         Info.WorkingDirectory = Home
         Info.RedirectStandardOutput = True
@@ -43,7 +47,9 @@ Public Class Session
         Info.EnvironmentVariables.Remove("XDG_CONFIG_HOME")
         Info.EnvironmentVariables("MONO_IOMAP") = "all"
         Info.EnvironmentVariables("MONO_BROWSER_ENGINE") = "webkit"
-        If Proxy IsNot Nothing Then Info.EnvironmentVariables("http_proxy") = Proxy
+        For Each Variable As KeyValuePair(Of String, String) In Variables
+            Info.EnvironmentVariables(Variable.Key) = Variable.Value
+        Next
         Dim Program1 As Process = Process.Start(Info)
         AddHandler Program1.OutputDataReceived, AddressOf Print
         AddHandler Program1.ErrorDataReceived, AddressOf Print
