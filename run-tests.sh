@@ -5,5 +5,5 @@ set -e
 cd "$(dirname "$0")"
 dotnet build SWB.slnx -nologo -v q
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
-xvfb-run -a -s "-screen 0 1280x1024x24" \
+xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" \
   mono "$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" bin/SWBTests.dll -noshadow "$@"

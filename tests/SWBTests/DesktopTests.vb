@@ -72,7 +72,7 @@ Public Class DesktopTests
             Threading.Thread.Sleep(1500)
             Assert.Equal(Shown, Session.Geometry(Window))
             Session.ClickToolbar(Window, "Close")
-            Assert.True(Session.WaitUntil(Function() User.Items()(0).Contains("|n|")))
+            Assert.True(Session.WaitUntil(Function() User.Items()(0).StartsWith(" ")))
             Assert.Equal({" http://desk.example/|n|0|n| 150| 160| 800| 300"}, User.Items())
         End Using
     End Sub
@@ -165,7 +165,7 @@ Public Class DesktopTests
             Session.ShowToolbar(Window)
             Session.ClickToolbar(Window, "Remove Item")
             Session.Press("^Yes$")
-            Assert.True(Session.WaitUntil(Function() User.Items().Length = 1))
+            Assert.True(Session.WaitUntil(Function() User.Items().Length = 1), User.Output())
             Assert.Equal({Other}, User.Items())
         End Using
     End Sub
