@@ -78,13 +78,14 @@ Namespace Mono.WebKit
                         Open(Current)
                     End If
                 Case Else
-                    Dim EventName As String = Mid(CallMsg.MethodName, 5)
+                    ' add_X and remove_X keep the handlers of event X.
+                    Dim EventName As String = Mid(CallMsg.MethodName, InStr(CallMsg.MethodName, "_") + 1)
                     Dim Handler As [Delegate] = Nothing
                     Handlers.TryGetValue(EventName, Handler)
                     If CallMsg.MethodName.StartsWith("add_") Then
                         Handlers(EventName) = [Delegate].Combine(Handler, CType(CallMsg.Args(0), [Delegate]))
                     ElseIf CallMsg.MethodName.StartsWith("remove_") Then
-                        Handlers(Mid(CallMsg.MethodName, 8)) = [Delegate].Remove(Handlers(Mid(CallMsg.MethodName, 8)), CType(CallMsg.Args(0), [Delegate]))
+                        Handlers(EventName) = [Delegate].Remove(Handler, CType(CallMsg.Args(0), [Delegate]))
                     End If
             End Select
             Return New ReturnMessage(Result, Nothing, 0, CallMsg.LogicalCallContext, CallMsg)
@@ -102,9 +103,8 @@ Namespace Mono.WebKit
         End Sub
 
         Private Sub Raise(ByVal EventName As String, ByVal e As EventArgs)
-            If Handlers.ContainsKey(EventName) AndAlso Handlers(EventName) IsNot Nothing Then
-                Handlers(EventName).DynamicInvoke(GetTransparentProxy(), e)
-            End If
+            Dim Handler As [Delegate] = Nothing
+            If Handlers.TryGetValue(EventName, Handler) AndAlso Handler IsNot Nothing Then Handler.DynamicInvoke(GetTransparentProxy(), e)
         End Sub
     End Class
 End Namespace
