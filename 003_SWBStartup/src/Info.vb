@@ -86,10 +86,8 @@ Public Class Info
             ' Str adds a leading space to positive numbers, so the new item gets "# 3".
             Shell("SWBDesktop.exe " + List.Items(List.Items.Count - 1) + "#" + Str(List.Items.Count - 1), AppWinStyle.NormalNoFocus)
         ElseIf Mid(Command(), 1, 3) = "sav" Then
-            ' Remove runs before Add, so the index refers to the old list. The updated item moves
-            ' to the end, and later items shift down by one.
-            List.Items.RemoveAt(Val(Mid(Command(), InStr(Command(), "#") + 1)))
-            List.Items.Add(Mid(Command(), 4, InStr(Command(), "#") - 4))
+            ' The updated item takes item n's place, so no other item moves.
+            List.Items(Val(Mid(Command(), InStr(Command(), "#") + 1))) = Mid(Command(), 4, InStr(Command(), "#") - 4)
             Dim k As String = ""
             For t As Integer = 0 To List.Items.Count - 1
                 k = k + List.Items(t) + Chr(13)

@@ -40,11 +40,11 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S4_SavReplacesTheItemByItsNewStateAtTheEnd()
+    Public Sub S4_SavPutsTheNewStateInTheItemsPlace()
         Using User As New Session
             User.WriteItems(Item0, Item1, Item2)
             User.Startup("sav http://zero.example/|n|0|n| 120| 130| 400| 300# 0")
-            Assert.Equal({Item1, Item2, " http://zero.example/|n|0|n| 120| 130| 400| 300"}, User.Items())
+            Assert.Equal({" http://zero.example/|n|0|n| 120| 130| 400| 300", Item1, Item2}, User.Items())
         End Using
     End Sub
 
