@@ -19,6 +19,9 @@ Public Class UpdaterTests
     <Fact>
     Public Sub U1_WithoutAServerItEndsSilently()
         Using User As New Session
+            ' A working folder as the start script makes it, where C:\Temp and C:\TEMP are one.
+            Directory.CreateDirectory(User.Home & "/C:/Temp")
+            Session.Run("ln", "-s Temp " & User.Home & "/C:/TEMP")
             User.Variables("http_proxy") = "http://127.0.0.1:9"
             Assert.True(User.Start("SWAtoUpdt.exe", "").WaitForExit(20000))
             Assert.Empty(Session.Windows("^Auto Update$"))
