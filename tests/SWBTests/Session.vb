@@ -76,7 +76,7 @@ Public Class Session
 
     Public ReadOnly Property ListFile As String
         Get
-            Return Path.Combine(Home, ".config/SuperWarrior/SWBStartup/1.0.0.0/Data/DeskItems.swrs")
+            Return Path.Combine(Home, ".config/SWBStartup/SWBStartup/1.0.0.0/Data/DeskItems.swrs")
         End Get
     End Property
 
