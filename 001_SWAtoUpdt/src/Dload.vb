@@ -40,7 +40,7 @@ Public Class Dload
     End Sub
 
     Private Sub WebClient_DownloadFileCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles WebClient.DownloadFileCompleted
-        If e.Error IsNot Nothing Then End
+        If (e.Error IsNot Nothing) Then End
         Me.Label2.Text = "Update downloaded successfully"
         Me.ProgressBar1.Value = 0
         Me.Label2.Visible = True
