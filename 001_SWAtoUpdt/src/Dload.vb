@@ -28,9 +28,9 @@ Public Class Dload
         Me.SaveFile.AddExtension = True
 
         If (cjb = 0) Then
-            Me.SaveFile.FileName = "C:\Temp\SuperWarrior Browser.txt"
+            Me.SaveFile.FileName = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.txt"
         Else
-            Me.SaveFile.FileName = "C:\Temp\SuperWarrior Browser.exe"
+            Me.SaveFile.FileName = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.exe"
         End If
         Stp = 1
 
@@ -51,7 +51,7 @@ Public Class Dload
         If (cjb = 0) Then
             Dim versio As String = ""
             Try
-                versio = (IO.File.ReadAllText("C:\TEMP\SuperWarrior Browser.txt"))
+                versio = (IO.File.ReadAllText(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.txt"))
             Catch
 
                 End
@@ -84,9 +84,9 @@ Public Class Dload
                 Me.SaveFile.DefaultExt = ext
                 Me.SaveFile.AddExtension = True
                 If (cjb = 0) Then
-                    Me.SaveFile.FileName = "C:\Temp\SuperWarrior Browser.txt"
+                    Me.SaveFile.FileName = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.txt"
                 Else
-                    Me.SaveFile.FileName = "C:\Temp\SuperWarrior Browser.exe"
+                    Me.SaveFile.FileName = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.exe"
                 End If
                 Stp = 1
                 Me.Focus()
@@ -150,7 +150,7 @@ Public Class Dload
             WebClient.DownloadFileAsync(New System.Uri(fURL), Me.SaveFile.FileName)
         ElseIf (Stp = 2) Then
             Dim HruSd As String = "" + _
-                         Chr(34) + "C:\TEMP\SuperWarrior Browser.exe" + Chr(34)
+                         Chr(34) + My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.exe" + Chr(34)
             Shell(HruSd, AppWinStyle.Hide)
             End
         End If

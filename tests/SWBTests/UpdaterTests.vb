@@ -19,9 +19,6 @@ Public Class UpdaterTests
     <Fact>
     Public Sub U1_WithoutAServerItEndsSilently()
         Using User As New Session
-            ' A working folder as the start script makes it, where C:\Temp and C:\TEMP are one.
-            Directory.CreateDirectory(User.Home & "/C:/Temp")
-            Session.Run("ln", "-s Temp " & User.Home & "/C:/TEMP")
             User.Variables("http_proxy") = "http://127.0.0.1:9"
             Assert.True(User.Start("SWAtoUpdt.exe", "").WaitForExit(20000))
             Assert.Empty(Session.Windows("^Auto Update$"))
@@ -45,8 +42,19 @@ Public Class UpdaterTests
             Session.Press("^&Update$")
             Session.WaitWindow("^Update downloaded successfully$")
             Session.WaitWindow("^[0-9.]+KB/[0-9.]+KB$")
-            Assert.Equal(File.ReadAllBytes(Path.Combine(Session.Bin, "SWBrowser.exe")), File.ReadAllBytes(User.Home & "/upd/run/C:/Temp/SuperWarrior Browser.exe"))
+            Assert.Equal(File.ReadAllBytes(Path.Combine(Session.Bin, "SWBrowser.exe")), File.ReadAllBytes(User.Home & "/.config/SWAtoUpdt/SWAtoUpdt/1.0.0.0/SuperWarrior Browser.exe"))
             Session.Press("^&Close$")
+            Assert.True(Run.WaitForExit(10000))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub U2_AFailedInstallerDownloadEndsSilently()
+        Using User As New Session
+            Dim Run As Process = Updater(User)
+            Session.WaitWindow("^New update available$")
+            File.Delete(User.Home & "/upd/served/files/swb_upd.exe.swrn")
+            Session.Press("^&Update$")
             Assert.True(Run.WaitForExit(10000))
         End Using
     End Sub
