@@ -48,7 +48,7 @@ Public Class URLReq
                 ' quits this dialog.
                 Shell("SWBDesktop " & NName, 4)
                 End
-            Catch
+            Catch ex As UriFormatException
                 Try
                     Dim Uri As New System.Uri("http://" & TextBox1.Text)
                     Info.WebBrowser1.Url = Uri
