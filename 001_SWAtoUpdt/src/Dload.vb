@@ -5,29 +5,29 @@ Public Class Dload
     Dim LURL As Object = ""
     Dim Op As Boolean = False
     Dim ext As String = ""
-    Dim cjb As Integer = 0
+    Dim FileNo As Integer = 0
     Dim fURL As String = ""
     Private Sub Dload_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Visible = False
-        Dim nms As String = ""
-        If (cjb = 0) Then
+        Dim FileName As String = ""
+        If (FileNo = 0) Then
             Me.Location = New System.Drawing.Point(5000, 5000)
             fURL = "http://updates.example/files/swb_upd.txt.swrn"
-            nms = "http://updates.example/files/swb_upd.txt.swrn"
+            FileName = "http://updates.example/files/swb_upd.txt.swrn"
         Else
             Me.Location = New System.Drawing.Point(100, 100)
             fURL = "http://updates.example/files/swb_upd.exe.swrn"
-            nms = "http://updates.example/files/swb_upd.exe.swrn"
+            FileName = "http://updates.example/files/swb_upd.exe.swrn"
         End If
-        Do While (nms.Contains("/"))
-            nms = Mid(nms, InStr(nms, "/") + 1)
+        Do While (FileName.Contains("/"))
+            FileName = Mid(FileName, InStr(FileName, "/") + 1)
         Loop
-        Me.Label1.Text = "File: " + nms
+        Me.Label1.Text = "File: " + FileName
         ext = Mid(Label1.Text, InStr(Label1.Text, ".") + 1)
         Me.SaveFile.DefaultExt = ext
         Me.SaveFile.AddExtension = True
 
-        If (cjb = 0) Then
+        If (FileNo = 0) Then
             Me.SaveFile.FileName = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.txt"
         Else
             Me.SaveFile.FileName = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.exe"
@@ -48,42 +48,42 @@ Public Class Dload
         Me.Button1.Text = "&Install"
         Me.Button1.Enabled = True
         Me.Button2.Text = "&Close"
-        If (cjb = 0) Then
-            Dim versio As String = ""
+        If (FileNo = 0) Then
+            Dim ServerVersion As String = ""
             Try
-                versio = (IO.File.ReadAllText(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.txt"))
+                ServerVersion = (IO.File.ReadAllText(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.txt"))
             Catch
 
                 End
             End Try
-            If (versio = My.Application.Info.Version.Major.ToString() + "." + My.Application.Info.Version.Minor.ToString() + "." + My.Application.Info.Version.Build.ToString() + "." + My.Application.Info.Version.Revision.ToString()) Then
+            If (ServerVersion = My.Application.Info.Version.Major.ToString() + "." + My.Application.Info.Version.Minor.ToString() + "." + My.Application.Info.Version.Build.ToString() + "." + My.Application.Info.Version.Revision.ToString()) Then
                 End
             Else
-                cjb = 1
+                FileNo = 1
                 Me.Visible = True
                 Stp = 0
                 Me.Label2.Text = "New update available"
                 Me.Label3.Text = ""
                 Me.Button1.Text = "&Update"
                 Me.Button2.Text = "&Cancel"
-                Dim nms As String = ""
-                If (cjb = 0) Then
+                Dim FileName As String = ""
+                If (FileNo = 0) Then
                     Me.Location = New System.Drawing.Point(5000, 5000)
                     fURL = "http://updates.example/files/swb_upd.txt.swrn"
-                    nms = "http://updates.example/files/swb_upd.txt.swrn"
+                    FileName = "http://updates.example/files/swb_upd.txt.swrn"
                 Else
                     Me.Location = New System.Drawing.Point(100, 100)
                     fURL = "http://updates.example/files/swb_upd.exe.swrn"
-                    nms = "http://updates.example/files/swb_upd.exe.swrn"
+                    FileName = "http://updates.example/files/swb_upd.exe.swrn"
                 End If
-                Do While (nms.Contains("/"))
-                    nms = Mid(nms, InStr(nms, "/") + 1)
+                Do While (FileName.Contains("/"))
+                    FileName = Mid(FileName, InStr(FileName, "/") + 1)
                 Loop
-                Me.Label1.Text = "File: " + nms
+                Me.Label1.Text = "File: " + FileName
                 ext = Mid(Label1.Text, InStr(Label1.Text, ".") + 1)
                 Me.SaveFile.DefaultExt = ext
                 Me.SaveFile.AddExtension = True
-                If (cjb = 0) Then
+                If (FileNo = 0) Then
                     Me.SaveFile.FileName = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.txt"
                 Else
                     Me.SaveFile.FileName = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.exe"
@@ -99,45 +99,45 @@ Public Class Dload
         Me.ProgressBar1.Value = e.ProgressPercentage
         Me.Label2.Visible = False
 
-        Dim rcvd As Decimal = e.BytesReceived
-        Dim nw As String
-        Dim ttll As Decimal = e.TotalBytesToReceive
-        Dim nw2 As String
-        nw = "0B"
-        nw2 = "0B"
-        If (rcvd < 1024) Then
-            rcvd = Decimal.Round(rcvd, 2)
-            nw = rcvd.ToString() + "B"
-        ElseIf (rcvd >= (1073741824)) Then
-            rcvd = rcvd / (1073741824)
-            rcvd = Decimal.Round(rcvd, 2)
-            nw = rcvd.ToString() + "GB"
-        ElseIf (rcvd >= (1048576)) Then
-            rcvd = rcvd / (1048576)
-            rcvd = Decimal.Round(rcvd, 2)
-            nw = rcvd.ToString() + "MB"
-        ElseIf (rcvd >= (1024)) Then
-            rcvd = rcvd / (1024)
-            rcvd = Decimal.Round(rcvd, 2)
-            nw = rcvd.ToString() + "KB"
+        Dim Received As Decimal = e.BytesReceived
+        Dim ReceivedText As String
+        Dim Total As Decimal = e.TotalBytesToReceive
+        Dim TotalText As String
+        ReceivedText = "0B"
+        TotalText = "0B"
+        If (Received < 1024) Then
+            Received = Decimal.Round(Received, 2)
+            ReceivedText = Received.ToString() + "B"
+        ElseIf (Received >= (1073741824)) Then
+            Received = Received / (1073741824)
+            Received = Decimal.Round(Received, 2)
+            ReceivedText = Received.ToString() + "GB"
+        ElseIf (Received >= (1048576)) Then
+            Received = Received / (1048576)
+            Received = Decimal.Round(Received, 2)
+            ReceivedText = Received.ToString() + "MB"
+        ElseIf (Received >= (1024)) Then
+            Received = Received / (1024)
+            Received = Decimal.Round(Received, 2)
+            ReceivedText = Received.ToString() + "KB"
         End If
-        If (ttll < 1024) Then
-            ttll = Decimal.Round(ttll, 2)
-            nw2 = ttll.ToString() + "B"
-        ElseIf (ttll >= (1073741824)) Then
-            ttll = ttll / (1073741824)
-            ttll = Decimal.Round(ttll, 2)
-            nw2 = ttll.ToString() + "GB"
-        ElseIf (ttll >= (1048576)) Then
-            ttll = ttll / (1048576)
-            ttll = Decimal.Round(ttll, 2)
-            nw2 = ttll.ToString() + "MB"
-        ElseIf (ttll >= (1024)) Then
-            ttll = ttll / (1024)
-            ttll = Decimal.Round(ttll, 2)
-            nw2 = ttll.ToString() + "KB"
+        If (Total < 1024) Then
+            Total = Decimal.Round(Total, 2)
+            TotalText = Total.ToString() + "B"
+        ElseIf (Total >= (1073741824)) Then
+            Total = Total / (1073741824)
+            Total = Decimal.Round(Total, 2)
+            TotalText = Total.ToString() + "GB"
+        ElseIf (Total >= (1048576)) Then
+            Total = Total / (1048576)
+            Total = Decimal.Round(Total, 2)
+            TotalText = Total.ToString() + "MB"
+        ElseIf (Total >= (1024)) Then
+            Total = Total / (1024)
+            Total = Decimal.Round(Total, 2)
+            TotalText = Total.ToString() + "KB"
         End If
-        Label3.Text = nw + "/" + nw2
+        Label3.Text = ReceivedText + "/" + TotalText
 
     End Sub
 
@@ -149,9 +149,7 @@ Public Class Dload
             Me.Label2.Text = "Connecting to server..."
             WebClient.DownloadFileAsync(New System.Uri(fURL), Me.SaveFile.FileName)
         ElseIf (Stp = 2) Then
-            Dim HruSd As String = "" + _
-                         Chr(34) + My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.exe" + Chr(34)
-            Shell(HruSd, AppWinStyle.Hide)
+            Shell(Chr(34) + My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\SuperWarrior Browser.exe" + Chr(34), AppWinStyle.Hide)
             End
         End If
     End Sub
@@ -184,7 +182,7 @@ Public Class Dload
     End Sub
 
     Private Sub Dload_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
-        If (cjb = 0) Then
+        If (FileNo = 0) Then
             Me.Visible = False
         Else
             Me.Visible = True
