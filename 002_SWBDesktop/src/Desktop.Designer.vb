@@ -35,8 +35,8 @@ Partial Class Desktop
         Me.Type_AutoRef = New System.Windows.Forms.ToolStripTextBox
         Me.AutoRef = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator
-        Me.Del = New System.Windows.Forms.ToolStripButton
-        Me.Xit = New System.Windows.Forms.ToolStripButton
+        Me.CloseDesktop = New System.Windows.Forms.ToolStripButton
+        Me.RemoveItem = New System.Windows.Forms.ToolStripButton
         Me.WebBrowser1 = New System.Windows.Forms.WebBrowser
         Me.TopBar = New System.Windows.Forms.Label
         Me.BackgroundWorker = New System.ComponentModel.BackgroundWorker
@@ -47,7 +47,7 @@ Partial Class Desktop
         'ToolStrip
         '
         Me.ToolStrip.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NormalMode, Me.ToolStripSeparator1, Me.ToolStripButton1, Me.ToolStripSeparator5, Me.ScrollBars, Me.Borders, Me.ToolStripSeparator2, Me.AutoHide, Me.ToolStripSeparator3, Me.Time_AutoRef, Me.Type_AutoRef, Me.AutoRef, Me.ToolStripSeparator4, Me.Del, Me.Xit})
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NormalMode, Me.ToolStripSeparator1, Me.ToolStripButton1, Me.ToolStripSeparator5, Me.ScrollBars, Me.Borders, Me.ToolStripSeparator2, Me.AutoHide, Me.ToolStripSeparator3, Me.Time_AutoRef, Me.Type_AutoRef, Me.AutoRef, Me.ToolStripSeparator4, Me.CloseDesktop, Me.RemoveItem})
         Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip.Name = "ToolStrip"
         Me.ToolStrip.Size = New System.Drawing.Size(482, 25)
@@ -157,24 +157,24 @@ Partial Class Desktop
         Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
         Me.ToolStripSeparator4.Size = New System.Drawing.Size(6, 6)
         '
-        'Del
+        'CloseDesktop
         '
-        Me.Del.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.Del.Image = CType(resources.GetObject("Del.Image"), System.Drawing.Image)
-        Me.Del.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.Del.Name = "Del"
-        Me.Del.Size = New System.Drawing.Size(37, 17)
-        Me.Del.Text = "Close"
-        Me.Del.ToolTipText = "Exit" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Double Click to Remove Item"
+        Me.CloseDesktop.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.CloseDesktop.Image = CType(resources.GetObject("CloseDesktop.Image"), System.Drawing.Image)
+        Me.CloseDesktop.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CloseDesktop.Name = "CloseDesktop"
+        Me.CloseDesktop.Size = New System.Drawing.Size(37, 17)
+        Me.CloseDesktop.Text = "Close"
+        Me.CloseDesktop.ToolTipText = "Exit" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Double Click to Remove Item"
         '
-        'Xit
+        'RemoveItem
         '
-        Me.Xit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.Xit.Image = CType(resources.GetObject("Xit.Image"), System.Drawing.Image)
-        Me.Xit.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.Xit.Name = "Xit"
-        Me.Xit.Size = New System.Drawing.Size(75, 17)
-        Me.Xit.Text = "&Remove Item"
+        Me.RemoveItem.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.RemoveItem.Image = CType(resources.GetObject("RemoveItem.Image"), System.Drawing.Image)
+        Me.RemoveItem.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.RemoveItem.Name = "RemoveItem"
+        Me.RemoveItem.Size = New System.Drawing.Size(75, 17)
+        Me.RemoveItem.Text = "&Remove Item"
         '
         'WebBrowser1
         '
@@ -240,8 +240,8 @@ Partial Class Desktop
     Friend WithEvents BackgroundWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents Timer As System.Windows.Forms.Timer
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Del As System.Windows.Forms.ToolStripButton
-    Friend WithEvents Xit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CloseDesktop As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RemoveItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
 

@@ -8,11 +8,11 @@ Public Class Desktop
     ''' <summary>
     ''' Last accepted text of the unit box. An invalid edit is reverted to this value.
     ''' </summary>
-    Private TT As String
+    Private AcceptedType As String
     ''' <summary>
     ''' Last accepted text of the time box. An invalid edit is reverted to this value.
     ''' </summary>
-    Private TS As String
+    Private AcceptedTime As String
 
     Public Sub New()
         InitializeComponent()
@@ -58,7 +58,7 @@ Public Class Desktop
             Try
                 Shell("SWBStartUp.exe sav " & SaveData, AppWinStyle.MinimizedNoFocus, False)
             Catch
-                MsgBox("SWBStartUp.exe not found." & ChrW(&HD) & "Please Reinstall the program.", MsgBoxStyle.Critical, "Error")
+                MsgBox("SWBStartUp.exe not found." & vbCr & "Please Reinstall the program.", MsgBoxStyle.Critical, "Error")
             End Try
             End
         End If
@@ -66,24 +66,24 @@ Public Class Desktop
 
     ''' <summary>
     ''' Pasted text or shifted digit keys get past the KeyDown filter. This check catches them.
-    ''' Assigning TS raises this event again, and it passes because TS was already accepted.
+    ''' Assigning AcceptedTime raises this event again, and it passes because that text was accepted.
     ''' </summary>
     Private Sub Time_AutoRef_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Time_AutoRef.TextChanged
         If IsNumeric(Time_AutoRef.Text) Then
-            TS = Time_AutoRef.Text
+            AcceptedTime = Time_AutoRef.Text
         ElseIf Time_AutoRef.Text = "" Then
-            TS = Time_AutoRef.Text
+            AcceptedTime = Time_AutoRef.Text
         Else
-            Time_AutoRef.Text = TS
+            Time_AutoRef.Text = AcceptedTime
         End If
     End Sub
 
     Private Sub Type_AutoRef_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Type_AutoRef.TextChanged
         ' CharacterCasing is Upper, so a typed lowercase s, m or h arrives here as S, M or H.
         If Type_AutoRef.Text = "S" Or Type_AutoRef.Text = "M" Or Type_AutoRef.Text = "H" Or Type_AutoRef.Text = "" Then
-            TT = Type_AutoRef.Text
+            AcceptedType = Type_AutoRef.Text
         Else
-            Type_AutoRef.Text = TT
+            Type_AutoRef.Text = AcceptedType
         End If
     End Sub
 
@@ -203,7 +203,7 @@ Public Class Desktop
 
                 If Type_AutoRef.Text = "S" Or Type_AutoRef.Text = "M" Or Type_AutoRef.Text = "H" Then
                 Else
-                    MsgBox("Please enter: " & ChrW(&HD) & "          1. S for Second(s)" & ChrW(&HD) & "          2. M for Minute(s)" & ChrW(&HD) & "          3. H for Hour(s)", MsgBoxStyle.Critical, "SuperWarrior Browser - Error")
+                    MsgBox("Please enter: " & vbCr & "          1. S for Second(s)" & vbCr & "          2. M for Minute(s)" & vbCr & "          3. H for Hour(s)", MsgBoxStyle.Critical, "SuperWarrior Browser - Error")
                     Exit Sub
                 End If
                 AutoRef.Checked = True
@@ -233,7 +233,7 @@ Public Class Desktop
         End Try
     End Sub
 
-    Private Sub Type_Autoref_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Type_AutoRef.KeyDown
+    Private Sub Type_AutoRef_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Type_AutoRef.KeyDown
         Try
             If e.KeyCode = Keys.H Or e.KeyCode = Keys.M Or e.KeyCode = Keys.S Then
             ElseIf e.KeyCode = Keys.Right Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete Then
@@ -319,14 +319,14 @@ Public Class Desktop
                 Try
                     Shell("SWBStartUp.exe err 01 " & Command(), AppWinStyle.MinimizedNoFocus, False)
                 Catch
-                    MsgBox("SWBStartUp.exe not found. Err 01" & ChrW(&HD) & "Please Reinstall the program.", MsgBoxStyle.Critical, "Error")
+                    MsgBox("SWBStartUp.exe not found. Err 01" & vbCr & "Please Reinstall the program.", MsgBoxStyle.Critical, "Error")
                 End Try
                 End
             End Try
             Try
                 ' Only the first character after the first "|" is read. Anything but "y" turns
                 ' scroll bars off.
-                Dim Scroll As String = New [String](Mid(Command(), (InStr(Command(), "|") + 1), 1))
+                Dim Scroll As String = Mid(Command(), (InStr(Command(), "|") + 1), 1)
                 If Scroll = "y" Then
                     ScrollBars.Checked = True
                 ElseIf Scroll = "n" Then
@@ -341,7 +341,7 @@ Public Class Desktop
                 ' Text between the second and third "|". If it is not an integer, the Catch leaves
                 ' auto refresh off.
                 Dim Refreshtimeoutint As Integer = Mid(Command(), InStr(InStr(Command(), "|") + 1, Command(), "|") + 1, InStr(InStr(InStr(Command(), "|") + 1, Command(), "|") + 1, Command(), "|") - InStr(InStr(Command(), "|") + 1, Command(), "|") - 1)
-                Dim RefreshtimeoutType As String = New [String](Mid(Command(), (InStr(InStr(InStr(Command(), "|") + 1, Command(), "|") + 1, Command(), "|") + 1), 1))
+                Dim RefreshtimeoutType As String = Mid(Command(), (InStr(InStr(InStr(Command(), "|") + 1, Command(), "|") + 1, Command(), "|") + 1), 1)
                 If Refreshtimeoutint = 0 And RefreshtimeoutType = "n" Then
                 Else
                     ' Str adds a leading space for positive numbers, for example " 30". IsNumeric
@@ -369,7 +369,7 @@ Public Class Desktop
                 Try
                     Shell("SWBStartUp.exe err 02 " & Command(), AppWinStyle.MinimizedNoFocus, False)
                 Catch
-                    MsgBox("SWBStartUp.exe not found. Err 02" & ChrW(&HD) & "Please Reinstall the program.", MsgBoxStyle.Critical, "Error")
+                    MsgBox("SWBStartUp.exe not found. Err 02" & vbCr & "Please Reinstall the program.", MsgBoxStyle.Critical, "Error")
                 End Try
                 End
             End Try
@@ -385,7 +385,7 @@ Public Class Desktop
                 Try
                     Shell("SWBStartUp.exe err 02 " & Command(), AppWinStyle.MinimizedNoFocus, False)
                 Catch
-                    MsgBox("SWBStartUp.exe not found. Err 03" & ChrW(&HD) & "Please Reinstall the program.", MsgBoxStyle.Critical, "Error")
+                    MsgBox("SWBStartUp.exe not found. Err 03" & vbCr & "Please Reinstall the program.", MsgBoxStyle.Critical, "Error")
                 End Try
                 End
             End Try
@@ -426,7 +426,7 @@ Public Class Desktop
     ''' <summary>
     ''' Writes the same field order as Desktop_FormClosing, then ends the process.
     ''' </summary>
-    Private Sub Del_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Del.Click
+    Private Sub CloseDesktop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseDesktop.Click
         'Save Options
         Dim SaveData As String = WebBrowser1.Url.ToString & "|"
         If WebBrowser1.ScrollBarsEnabled = True Then
@@ -449,12 +449,12 @@ Public Class Desktop
         Try
             Shell("SWBStartUp.exe sav " & SaveData, AppWinStyle.MinimizedNoFocus, False)
         Catch
-            MsgBox("SWBStartUp.exe not found." & ChrW(&HD) & "Please Reinstall the program.")
+            MsgBox("SWBStartUp.exe not found." & vbCr & "Please Reinstall the program.")
         End Try
         End
     End Sub
 
-    Private Sub Xit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Xit.Click
+    Private Sub RemoveItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RemoveItem.Click
         If MessageBox.Show("Are you sure you want to remove this item from your desktop?", "SuperWarrior Browser", _
    MessageBoxButtons.YesNo, MessageBoxIcon.Warning, _
    MessageBoxDefaultButton.Button3, _
@@ -463,7 +463,7 @@ Public Class Desktop
                 ' The whole original command line is handed to the launcher unchanged.
                 Shell("SWBStartUp.exe del " & Command(), AppWinStyle.MinimizedNoFocus, False)
             Catch
-                MsgBox("SWBStartUp.exe not found." & ChrW(&HD) & "Please Reinstall the program.")
+                MsgBox("SWBStartUp.exe not found." & vbCr & "Please Reinstall the program.")
             End Try
             End
         End If
