@@ -29,7 +29,7 @@ Public Class LocSizReq
             Next
             Dim NName As String = Mid(Label2.Text, 1, Bar) & TextBox1.Text & "|" & TextBox2.Text & "|" & TextBox3.Text & "|" & TextBox4.Text & Mid(Command(), InStr(Command(), "#"))
 
-            Shell("SWBDesktop " & NName, 4)
+            Shell("SWBDesktop " & NName, AppWinStyle.NormalNoFocus)
             End
         Else
             MsgBox("Please enter numbers for the location and size.", MsgBoxStyle.Critical, "SuperWarrior Browser - Error")

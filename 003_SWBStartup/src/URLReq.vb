@@ -36,7 +36,6 @@ Public Class URLReq
                 Dim Uri As New System.Uri(TextBox1.Text)
                 Info.WebBrowser1.Url = Uri
 
-                Dim TNO As Integer = Val(Mid(Command(), InStr(Command(), "#") + 1))
                 Dim OName As String = TextBox1.Text & Mid(Command(), InStr(Command(), "|"), InStr(Command(), "#") - 1)
                 Dim NName As String = TextBox1.Text & Mid(Command(), InStr(Command(), "|"))
                 ' The number after "#" is the list index to replace; Val stops at the first
@@ -44,22 +43,19 @@ Public Class URLReq
                 Info.List.Items.RemoveAt(Val(Mid(Command(), InStr(Command(), "#") + 1)))
                 Info.List.Items.Add(OName)
 
-                ' Style 4 starts the desktop program in a normal window without focus; End then
-                ' quits this dialog.
-                Shell("SWBDesktop " & NName, 4)
+                Shell("SWBDesktop " & NName, AppWinStyle.NormalNoFocus)
                 End
             Catch ex As UriFormatException
                 Try
                     Dim Uri As New System.Uri("http://" & TextBox1.Text)
                     Info.WebBrowser1.Url = Uri
 
-                    Dim TNO As Integer = Val(Mid(Command(), InStr(Command(), "#") + 1))
                     Dim OName As String = "http://" & TextBox1.Text & Mid(Command(), InStr(Command(), "|"), InStr(Command(), "#") - 1)
                     Dim NName As String = "http://" & TextBox1.Text & Mid(Command(), InStr(Command(), "|"))
                     Info.List.Items.RemoveAt(Val(Mid(Command(), InStr(Command(), "#") + 1)))
                     Info.List.Items.Add(OName)
 
-                    Shell("SWBDesktop " & NName, 4)
+                    Shell("SWBDesktop " & NName, AppWinStyle.NormalNoFocus)
                     MsgBox("SWBDesktop " & NName)
                     End
                 Catch
