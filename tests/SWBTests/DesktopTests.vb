@@ -1,8 +1,7 @@
 Imports System.Text.RegularExpressions
 
 ''' <summary>
-''' A desktop window's jobs (D1 to D11 of shared/JOBS.md), the window started as SWBStartup starts
-''' it and driven by pointer.
+''' A desktop window's jobs, the window started as SWBStartup starts it and driven by pointer.
 ''' </summary>
 Public Class DesktopTests
 
@@ -26,7 +25,7 @@ Public Class DesktopTests
     End Function
 
     <Fact>
-    Public Sub D1_OpensThePageWithAutoRefreshAtItsPlaceWithTheToolbarHidden()
+    Public Sub OpensThePageWithAutoRefreshAtItsPlaceWithTheToolbarHidden()
         Using User As New Session
             Dim Window As String = User.Desktop("http://desk.example/|y|1|S|150|160|800|300")
             Assert.Equal(Hidden, Session.Geometry(Window))
@@ -37,7 +36,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub D2_AnUnreadableItemIsHandedToSWBStartup()
+    Public Sub AnUnreadableItemIsHandedToSWBStartup()
         Using User As New Session
             Dim Desktop As Process = User.Start("SWBDesktop.exe", "")
             Session.Answer("SuperWarrior Browser - Error")
@@ -52,7 +51,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub D3_TheToolbarShowsAtTheTopEdgeAndHidesWhenLeft()
+    Public Sub TheToolbarShowsAtTheTopEdgeAndHidesWhenLeft()
         Using User As New Session
             Dim Window As String = Open(User, Item)
             Assert.Equal(Shown, Session.Geometry(Window))
@@ -63,7 +62,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub D4_ScrollBarsOffAndAutoHideOffStayAndAreSaved()
+    Public Sub ScrollBarsOffAndAutoHideOffStayAndAreSaved()
         Using User As New Session
             Dim Window As String = Open(User, Item)
             Session.ClickToolbar(Window, "Scroll Bars")
@@ -78,7 +77,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub D4_D9_BordersKeepThePageAndClosingByHandSavesTheHeightWithTheToolbar()
+    Public Sub BordersKeepThePageAndClosingByHandSavesTheHeightWithTheToolbar()
         Using User As New Session
             Dim Window As String = Open(User, Other, Item)
             Session.ClickToolbar(Window, "Borders")
@@ -95,7 +94,7 @@ Public Class DesktopTests
         End Using
     End Sub
     <Fact>
-    Public Sub D5_AutoRefreshStopsAndStartsByItsButtonAndChecksTimeAndUnit()
+    Public Sub AutoRefreshStopsAndStartsByItsButtonAndChecksTimeAndUnit()
         Using User As New Session
             Dim Window As String = Open(User, "http://desk.example/|y|1|S|150|160|800|300")
             Session.ClickToolbar(Window, "Auto Refresh")
@@ -122,7 +121,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub D6_RefreshReloadsThePage()
+    Public Sub RefreshReloadsThePage()
         Using User As New Session
             Session.ClickToolbar(Open(User, Item), "Refresh")
             Assert.True(Session.WaitUntil(Function() User.Output().Contains("reload http://desk.example/"), 5))
@@ -130,7 +129,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub D7_DraggingTheToolbarMovesTheBorderlessWindow()
+    Public Sub DraggingTheToolbarMovesTheBorderlessWindow()
         Using User As New Session
             Dim Window As String = Open(User, Item)
             Session.Xdo("mousemove --window " & Window & " 795 12 mousedown 1")
@@ -144,7 +143,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub D8_CloseSavesTheStateInPlaceOfItsItem()
+    Public Sub CloseSavesTheStateInPlaceOfItsItem()
         Using User As New Session
             Dim Desktop As String = Open(User, Other, Item)
             Session.ClickToolbar(Desktop, "Close")
@@ -155,7 +154,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub D10_RemoveItemAsksAndOnlyYesRemovesTheItem()
+    Public Sub RemoveItemAsksAndOnlyYesRemovesTheItem()
         Using User As New Session
             Dim Window As String = Open(User, Other, Item)
             Session.ClickToolbar(Window, "Remove Item")
@@ -171,7 +170,7 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
-    Public Sub D11_OpenInNewWindowStartsSWBrowserWithThePage()
+    Public Sub OpenInNewWindowStartsSWBrowserWithThePage()
         Using User As New Session
             Session.ClickToolbar(Open(User, Item), "Open in New Window")
             Assert.True(Session.WaitUntil(Function() User.Output().Contains("SWBrowser opens http://desk.example/"), 10))

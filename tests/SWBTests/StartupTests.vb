@@ -1,5 +1,5 @@
 ''' <summary>
-''' SWBStartup's commands (S1 to S8 of shared/JOBS.md), run as SWBDesktop and the user run them.
+''' SWBStartup's commands, run as SWBDesktop and the user run them.
 ''' </summary>
 Public Class StartupTests
 
@@ -8,7 +8,7 @@ Public Class StartupTests
     Private Const Item2 As String = "http://two.example/|y|0|n|100|500|300|200"
 
     <Fact>
-    Public Sub S1_NoCommandShowsItsMessageAndEnds()
+    Public Sub NoCommandShowsItsMessageAndEnds()
         Using User As New Session
             Dim Startup As Process = User.Start("SWBStartup.exe", "")
             Session.WaitWindow("^SuperWarrior Browser$")
@@ -20,7 +20,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S2_AddStoresTheItemAndOpensItsDesktop()
+    Public Sub AddStoresTheItemAndOpensItsDesktop()
         Using User As New Session
             User.WriteItems(Item1)
             User.Startup("add " & Item0)
@@ -31,7 +31,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S3_DelRemovesTheItemOfTheIndex()
+    Public Sub DelRemovesTheItemOfTheIndex()
         Using User As New Session
             User.WriteItems(Item0, Item1, Item2)
             User.Startup("del " & Item1 & "# 1")
@@ -40,7 +40,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S4_SavPutsTheNewStateInTheItemsPlace()
+    Public Sub SavPutsTheNewStateInTheItemsPlace()
         Using User As New Session
             User.WriteItems(Item0, Item1, Item2)
             User.Startup("sav http://zero.example/|n|0|n| 120| 130| 400| 300# 0")
@@ -49,7 +49,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S5_GdiOpensEveryItemAtItsPlace()
+    Public Sub GdiOpensEveryItemAtItsPlace()
         Using User As New Session
             User.WriteItems(Item0, Item2)
             User.Startup("gdi")
@@ -61,7 +61,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S5_GdiWithoutSWBDesktopShowsItsMessage()
+    Public Sub GdiWithoutSWBDesktopShowsItsMessage()
         Using User As New Session
             Dim Folder As String = Path.Combine(User.Home, "app")
             Directory.CreateDirectory(Folder)
@@ -84,7 +84,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S6_ReplaceOpensTheDesktopOnTheNewUrlAndItsCloseStoresIt()
+    Public Sub ReplaceOpensTheDesktopOnTheNewUrlAndItsCloseStoresIt()
         Using User As New Session
             OpenWithBadItem(User, "notaurl|n|0|n|300|400|800|200")
             Session.Answer("SWBStartup")
@@ -105,7 +105,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S6_ReplaceAddsHttpWhereTheUrlNeedsIt()
+    Public Sub ReplaceAddsHttpWhereTheUrlNeedsIt()
         Using User As New Session
             OpenWithBadItem(User, "notaurl|y|0|n|300|400|500|200")
             Session.Answer("SWBStartup")
@@ -118,7 +118,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S6_DeleteItemRemovesItFromTheListAndClosingIsRefused()
+    Public Sub DeleteItemRemovesItFromTheListAndClosingIsRefused()
         Using User As New Session
             OpenWithBadItem(User, "notaurl|y|0|n|300|400|500|200")
             Session.Answer("SWBStartup")
@@ -132,7 +132,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S7_LocSizReqChecksTheNumbersAndOpensTheDesktopThere()
+    Public Sub LocSizReqChecksTheNumbersAndOpensTheDesktopThere()
         Using User As New Session
             OpenWithBadItem(User, "http://seven.example/|y|0|n|10")
             Session.WaitWindow("^http://seven.example/\|y\|0\|n\|10$")
@@ -151,7 +151,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S7_LocSizReqDeleteItemRemovesItFromTheList()
+    Public Sub LocSizReqDeleteItemRemovesItFromTheList()
         Using User As New Session
             OpenWithBadItem(User, "http://seven.example/|y|0|n|10")
             Session.Press("^&Delete Item$")
@@ -161,7 +161,7 @@ Public Class StartupTests
     End Sub
 
     <Fact>
-    Public Sub S8_AnotherErrCodeSaysItIsNotInstalledProperly()
+    Public Sub AnotherErrCodeSaysItIsNotInstalledProperly()
         Using User As New Session
             Dim Startup As Process = User.Start("SWBStartup.exe", "err 03 " & Item0 & "# 0")
             Session.Answer("SuperWarrior Browser - Error")

@@ -1,6 +1,6 @@
 ''' <summary>
-''' SWAtoUpdt's jobs (U1 to U4 of shared/JOBS.md), started by its README command against the
-''' stand-in update server, or with no server at all.
+''' SWAtoUpdt's jobs, started by its README command against the stand-in update server, or with no
+''' server at all.
 ''' </summary>
 Public Class UpdaterTests
 
@@ -17,7 +17,7 @@ Public Class UpdaterTests
     End Function
 
     <Fact>
-    Public Sub U1_WithoutAServerItEndsSilently()
+    Public Sub WithoutAServerItEndsSilently()
         Using User As New Session
             User.Variables("http_proxy") = "http://127.0.0.1:9"
             Assert.True(User.Start("SWAtoUpdt.exe", "").WaitForExit(20000))
@@ -26,7 +26,7 @@ Public Class UpdaterTests
     End Sub
 
     <Fact>
-    Public Sub U1_TheSameVersionEndsSilently()
+    Public Sub TheSameVersionEndsSilently()
         Using User As New Session
             Assert.True(Updater(User, "1.0.0.0").WaitForExit(20000))
             Assert.Contains("GET http://updates.example/files/swb_upd.txt.swrn", User.Output())
@@ -35,7 +35,7 @@ Public Class UpdaterTests
     End Sub
 
     <Fact>
-    Public Sub U2_UpdateDownloadsTheInstallerAndCloseEnds()
+    Public Sub UpdateDownloadsTheInstallerAndCloseEnds()
         Using User As New Session
             Dim Run As Process = Updater(User)
             Session.WaitWindow("^New update available$")
@@ -49,7 +49,7 @@ Public Class UpdaterTests
     End Sub
 
     <Fact>
-    Public Sub U2_AFailedInstallerDownloadEndsSilently()
+    Public Sub AFailedInstallerDownloadEndsSilently()
         Using User As New Session
             Dim Run As Process = Updater(User)
             Session.WaitWindow("^New update available$")
@@ -60,7 +60,7 @@ Public Class UpdaterTests
     End Sub
 
     <Fact>
-    Public Sub U3_InstallStartsTheInstallerAndEnds()
+    Public Sub InstallStartsTheInstallerAndEnds()
         Using User As New Session
             Dim Run As Process = Updater(User)
             Session.Press("^&Update$")
@@ -71,7 +71,7 @@ Public Class UpdaterTests
     End Sub
 
     <Fact>
-    Public Sub U4_CancelAsksAndOnlyYesEnds()
+    Public Sub CancelAsksAndOnlyYesEnds()
         Using User As New Session
             Dim Run As Process = Updater(User)
             Session.Press("^&Cancel$")
