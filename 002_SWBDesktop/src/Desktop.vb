@@ -66,7 +66,7 @@ Public Class Desktop
 
     ''' <summary>
     ''' Pasted text or shifted digit keys get past the KeyDown filter. This check catches them.
-    ''' Assigning AcceptedTime raises this event again, and it passes because that text was accepted.
+    ''' Reverting to AcceptedTime raises this event again, and it passes because that text was accepted.
     ''' </summary>
     Private Sub Time_AutoRef_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Time_AutoRef.TextChanged
         If IsNumeric(Time_AutoRef.Text) Then
